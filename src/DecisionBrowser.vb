@@ -14,6 +14,7 @@ Public Class DecisionBrowser
         ' Add any initialization after the InitializeComponent() call.
         myFrmSearch = aFrmSearch
         myTitle = aTitle
+        LbReferenceTitle.Text = myTitle
     End Sub
 
     ''' <summary>

@@ -1,0 +1,6 @@
+''' <summary>
+''' Shown while the licence is checked.
+''' </summary>
+Public Class SplScrPravis
+
+End Class

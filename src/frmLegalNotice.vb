@@ -1,0 +1,3 @@
+Public Class frmLegalNotice
+
+End Class
