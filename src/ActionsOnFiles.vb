@@ -133,7 +133,7 @@ Public Class ActionsOnFiles
                 If CreateFolder(aFolder) = False Then Return False
             Next
         Catch ex As Exception
-            CreateFoldersInCollection = False
+            Return False
         End Try
 
         Return True
