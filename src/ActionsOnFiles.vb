@@ -197,7 +197,9 @@ Public Class ActionsOnFiles
         bm = Bmp
         g.Dispose()
         'Save new icon file (.ico)
-        bm.Save(ImageFullPath, ImageFormat.Icon)
+        Using IconFile As New FileStream(ImageFullPath, FileMode.Create)
+            Icon.FromHandle(bm.GetHicon()).Save(IconFile)
+        End Using
         'Close all used resources
         bm.Dispose()
         Return False

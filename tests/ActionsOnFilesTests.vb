@@ -83,7 +83,7 @@ Public Class ActionsOnFilesTests
 
         Dim icon = NewPng("icon.png")
         Assert.False(ActionsOnFiles.ConvertImageToImage(icon))
-        Using converted As New Bitmap(icon)
+        Using converted As New Icon(icon)
             Assert.Equal(New Size(27, 33), converted.Size)
         End Using
     End Sub
