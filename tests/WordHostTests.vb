@@ -1,7 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>The add-in as WordHost loads it: its buttons, the licence check, the About box and registration.</summary>
-Public Class WordHostJobsTests
+Public Class WordHostTests
 
     Private Shared Function Button(ByVal host As WordHost.WordWindow, ByVal caption As String) As ToolStripItem
         Return host.Bar.Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = caption)

@@ -1,5 +1,5 @@
 ''' <summary>The search form, the legal notice and the About box's licence viewer, behind the licence check.</summary>
-Public Class SearchFormJobsTests
+Public Class SearchFormTests
 
     <Fact>
     Public Sub SearchShowsTheSelectedReferenceInADecisionBrowserReplacedByTheNext()
