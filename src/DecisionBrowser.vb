@@ -1,6 +1,5 @@
 Imports System.Windows.Forms
 Imports AddinExpress.MSO
-Imports MagicLibrary
 
 Public Class DecisionBrowser
 
