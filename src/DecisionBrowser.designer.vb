@@ -23,11 +23,11 @@ Partial Class DecisionBrowser
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel
         Me.LbReferenceTitle = New System.Windows.Forms.Label
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.LbReference = New System.Windows.Forms.Label
         Me.WebBrowser = New System.Windows.Forms.WebBrowser
         Me.TableLayoutPanel3 = New System.Windows.Forms.TableLayoutPanel
         Me.myToolTip = New System.Windows.Forms.ToolTip(Me.components)
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.LbLegalNotice = New System.Windows.Forms.Label
         Me.TableLayoutPanel1.SuspendLayout()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.TableLayoutPanel3.SuspendLayout()
@@ -41,7 +41,7 @@ Partial Class DecisionBrowser
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 123.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 6.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2, 1, 0)
-        Me.TableLayoutPanel1.Controls.Add(Me.Label1, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.LbReference, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.WebBrowser, 0, 1)
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel3, 0, 2)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -82,17 +82,17 @@ Partial Class DecisionBrowser
         Me.LbReferenceTitle.Text = "Reference title"
         Me.LbReferenceTitle.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'Label1
+        'LbReference
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Label1.ForeColor = System.Drawing.Color.Black
-        Me.Label1.Location = New System.Drawing.Point(3, 0)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(63, 34)
-        Me.Label1.TabIndex = 5
-        Me.Label1.Text = "Reference:"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LbReference.AutoSize = True
+        Me.LbReference.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LbReference.ForeColor = System.Drawing.Color.Black
+        Me.LbReference.Location = New System.Drawing.Point(3, 0)
+        Me.LbReference.Name = "LbReference"
+        Me.LbReference.Size = New System.Drawing.Size(63, 34)
+        Me.LbReference.TabIndex = 5
+        Me.LbReference.Text = "Reference:"
+        Me.LbReference.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'WebBrowser
         '
@@ -109,7 +109,7 @@ Partial Class DecisionBrowser
         Me.TableLayoutPanel3.ColumnCount = 1
         Me.TableLayoutPanel1.SetColumnSpan(Me.TableLayoutPanel3, 3)
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel3.Controls.Add(Me.Label2, 0, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.LbLegalNotice, 0, 0)
         Me.TableLayoutPanel3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(3, 590)
         Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
@@ -118,18 +118,18 @@ Partial Class DecisionBrowser
         Me.TableLayoutPanel3.Size = New System.Drawing.Size(784, 15)
         Me.TableLayoutPanel3.TabIndex = 7
         '
-        'Label2
+        'LbLegalNotice
         '
-        Me.Label2.AutoSize = True
-        Me.Label2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label2.ForeColor = System.Drawing.Color.Blue
-        Me.Label2.Location = New System.Drawing.Point(3, 0)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(778, 15)
-        Me.Label2.TabIndex = 0
-        Me.Label2.Text = "Legal notice"
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.LbLegalNotice.AutoSize = True
+        Me.LbLegalNotice.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LbLegalNotice.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LbLegalNotice.ForeColor = System.Drawing.Color.Blue
+        Me.LbLegalNotice.Location = New System.Drawing.Point(3, 0)
+        Me.LbLegalNotice.Name = "LbLegalNotice"
+        Me.LbLegalNotice.Size = New System.Drawing.Size(778, 15)
+        Me.LbLegalNotice.TabIndex = 0
+        Me.LbLegalNotice.Text = "Legal notice"
+        Me.LbLegalNotice.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'DecisionBrowser
         '
@@ -152,7 +152,7 @@ Partial Class DecisionBrowser
     Friend WithEvents myToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents LbReferenceTitle As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LbReference As System.Windows.Forms.Label
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LbLegalNotice As System.Windows.Forms.Label
 End Class

@@ -19,7 +19,7 @@ Public Class DecisionBrowser
     ''' <summary>
     ''' The blue underlined label acts as a link. Each click opens another, non-modal notice window.
     ''' </summary>
-    Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
+    Private Sub LbLegalNotice_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LbLegalNotice.Click
         Dim myFrmLegalNotice As New frmLegalNotice
         myFrmLegalNotice.Show()
     End Sub

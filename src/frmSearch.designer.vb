@@ -18,7 +18,7 @@ Partial Class frmSearch
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.PnSearch = New System.Windows.Forms.Panel
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.LbCaseReference = New System.Windows.Forms.Label
         Me.TBSearchJudgment = New System.Windows.Forms.TextBox
         Me.BtSearch = New System.Windows.Forms.Button
         Me.LbHint = New System.Windows.Forms.Label
@@ -27,7 +27,7 @@ Partial Class frmSearch
         '
         'PnSearch
         '
-        Me.PnSearch.Controls.Add(Me.Label1)
+        Me.PnSearch.Controls.Add(Me.LbCaseReference)
         Me.PnSearch.Controls.Add(Me.TBSearchJudgment)
         Me.PnSearch.Controls.Add(Me.BtSearch)
         Me.PnSearch.Controls.Add(Me.LbHint)
@@ -36,12 +36,12 @@ Partial Class frmSearch
         Me.PnSearch.Size = New System.Drawing.Size(796, 34)
         Me.PnSearch.TabIndex = 0
         '
-        'Label1
+        'LbCaseReference
         '
-        Me.Label1.Location = New System.Drawing.Point(3, 9)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(100, 16)
-        Me.Label1.Text = "Case reference:"
+        Me.LbCaseReference.Location = New System.Drawing.Point(3, 9)
+        Me.LbCaseReference.Name = "LbCaseReference"
+        Me.LbCaseReference.Size = New System.Drawing.Size(100, 16)
+        Me.LbCaseReference.Text = "Case reference:"
         '
         'TBSearchJudgment
         '
@@ -80,7 +80,7 @@ Partial Class frmSearch
 
     End Sub
     Friend WithEvents PnSearch As System.Windows.Forms.Panel
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LbCaseReference As System.Windows.Forms.Label
     Friend WithEvents TBSearchJudgment As System.Windows.Forms.TextBox
     Friend WithEvents BtSearch As System.Windows.Forms.Button
     Friend WithEvents LbHint As System.Windows.Forms.Label
