@@ -98,8 +98,8 @@ Public Class ActionsOnFiles
     Public Shared Function ReturnSizeOfFile(ByVal aFileAddress As String) As Integer
         Dim returnint As Integer
         Try
-            returnint = Int(FileLen(aFileAddress))
-        Catch ex4 As Exception
+            returnint = FileLen(aFileAddress)
+        Catch ex As Exception
         End Try
         Return returnint
     End Function
@@ -194,14 +194,13 @@ Public Class ActionsOnFiles
         ' The source must be disposed before the save, because a Bitmap built from a path keeps
         ' the file locked.
         bm.Dispose()
-        bm = Bmp
         g.Dispose()
         'Save new icon file (.ico)
         Using IconFile As New FileStream(ImageFullPath, FileMode.Create)
-            Icon.FromHandle(bm.GetHicon()).Save(IconFile)
+            Icon.FromHandle(Bmp.GetHicon()).Save(IconFile)
         End Using
         'Close all used resources
-        bm.Dispose()
+        Bmp.Dispose()
         Return False
     End Function
 
@@ -209,9 +208,7 @@ Public Class ActionsOnFiles
     ''' Image.FromFile keeps the file locked until the returned image is disposed.
     ''' </summary>
     Public Shared Function MakeImageFromFileFullPath(ByVal anImageFullPath As String) As Image
-        Dim arionImage As Image
-        arionImage = Image.FromFile(anImageFullPath)
-        Return arionImage
+        Return Image.FromFile(anImageFullPath)
     End Function
 
     ''' <summary>
@@ -230,8 +227,8 @@ Public Class ActionsOnFiles
     Public Shared Function NumberOfFilesInFolderAndSubFolders(ByVal aFolderAddress As String) As Integer
         Dim NumberOfFiles As Integer = 0
         NumberOfFiles += NumberOfFilesDirectlyUnderThisFolder(aFolderAddress)
-        For Each Diag As String In Directory.GetDirectories(aFolderAddress)
-            NumberOfFiles += NumberOfFilesInFolderAndSubFolders(Diag)
+        For Each aSubFolder As String In Directory.GetDirectories(aFolderAddress)
+            NumberOfFiles += NumberOfFilesInFolderAndSubFolders(aSubFolder)
         Next
         Return NumberOfFiles
     End Function
@@ -239,7 +236,7 @@ Public Class ActionsOnFiles
     Public Shared Function NumberOfFilesDirectlyUnderThisFolder(ByVal aFolderAddress As String) As Integer
         Dim NumberOfFiles As Integer = 0
         Try
-            For Each DiagFile As String In Directory.GetFiles(aFolderAddress)
+            For Each aFile As String In Directory.GetFiles(aFolderAddress)
                 NumberOfFiles += 1
             Next
             Return NumberOfFiles
@@ -287,8 +284,7 @@ Public Class ActionsOnFiles
     ''' The UTC time is returned as a string in the current culture's date format.
     ''' </summary>
     Public Shared Function ReturnTodaysDate()
-        Dim todaysdateandhour As Date = System.DateTime.Now
-        Dim universaltime As String = todaysdateandhour.ToUniversalTime
+        Dim universaltime As String = System.DateTime.Now.ToUniversalTime
 
         Return universaltime
     End Function
