@@ -3,7 +3,7 @@ Imports System.Text
 
 Public Class GetAddressOfCommonDocs
 
-    Private Const CSIDL_COMMON_DOCUMENTS As Integer = &H2EL
+    Private Const CSIDL_COMMON_DOCUMENTS As Integer = &H2E
 
     Public Shared Function ReturnAddressAsString() As String
         ' 300 characters covers the 260-character MAX_PATH buffer that SHGetFolderPath requires.
